@@ -305,7 +305,7 @@ Public Class Form1
         '先頭に書き込む文
         stfnamedeta = "solid 3d_data"
 
-        WriteLine(i, stfnamedeta)
+        PrintLine(i, stfnamedeta)
 
         Label1.Text = "処理2/3（模型データ作成中）"
         Application.DoEvents()
@@ -396,7 +396,7 @@ Public Class Form1
                 stgazou += vbTab & vbTab & "endloop" & vbCrLf
                 stgazou += vbTab & "endfacet" & vbCrLf
 
-                WriteLine(i, stgazou)
+                PrintLine(i, stgazou)
 
             Next x_x
 
@@ -457,7 +457,7 @@ Public Class Form1
             stgazou += vbTab & vbTab & "endloop" & vbCrLf
             stgazou += vbTab & "endfacet" & vbCrLf
 
-            WriteLine(i, stgazou)
+            PrintLine(i, stgazou)
 
         Next y_y
 
@@ -514,7 +514,7 @@ Public Class Form1
             stgazou += vbTab & vbTab & "endloop" & vbCrLf
             stgazou += vbTab & "endfacet" & vbCrLf
 
-            WriteLine(i, stgazou)
+            PrintLine(i, stgazou)
 
         Next y_y
 
@@ -571,7 +571,7 @@ Public Class Form1
             stgazou += vbTab & vbTab & "endloop" & vbCrLf
             stgazou += vbTab & "endfacet" & vbCrLf
 
-            WriteLine(i, stgazou)
+            PrintLine(i, stgazou)
 
         Next x_x
 
@@ -628,7 +628,7 @@ Public Class Form1
             stgazou += vbTab & vbTab & "endloop" & vbCrLf
             stgazou += vbTab & "endfacet" & vbCrLf
 
-            WriteLine(i, stgazou)
+            PrintLine(i, stgazou)
         Next x_x
 
 
@@ -638,7 +638,7 @@ Public Class Form1
         '最後に書き込む文
         stgazou = "endsolid"
 
-        WriteLine(i, stgazou)
+        PrintLine(i, stgazou)
 
         FileClose(i)
 

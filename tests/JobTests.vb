@@ -83,6 +83,10 @@ Public Class JobTests
             Assert.StartsWith("処理終了", form.Label1.Text)
             Assert.True(form.Button1.Enabled AndAlso form.Button2.Enabled AndAlso form.c1_mm.Enabled AndAlso form.mokei.Enabled)
 
+            Dim text = File.ReadAllText(stl)
+            Assert.StartsWith("solid", text)
+            Assert.EndsWith("endsolid", text.TrimEnd())
+            Assert.DoesNotContain("""", text)
             Dim vertices = FormDriver.Vertices(stl)
             Assert.Equal(1.4, HeightAt(vertices, 45, 30), 3)
             Assert.Equal(0.2, HeightAt(vertices, 15, 15), 3)
