@@ -206,9 +206,8 @@ Public Class Form1
 
         Label1.Text = yoko & " : " & tate
 
-        ' Fixed at 2561 × 2561 entries; an image larger than that on either side indexes outside
-        ' the array.
-        Dim c(0 To 2560, 0 To 2560) As Double
+        ' One entry for each pixel of the image.
+        Dim c(0 To yoko, 0 To tate) As Double
         Dim staatai As Double
         Dim stmin, sty2 As Double
         Dim stfnamedeta As String

@@ -61,6 +61,12 @@ Public Class StlRuleTests
             Assert.Equal(Math.Round(100 * 6 / 7, 2), vertices.Max(Function(v) v(0)), 3)
             Assert.Equal(0, vertices.Min(Function(v) v(1)), 3)
             Assert.Equal(0.35, vertices.Max(Function(v) v(1)), 3)
+
+            ' A photo wider than 2561 pixels is scaled the same way.
+            form.f_in.Text = MakeImage(NewFolder(), 2600, 3)
+            Press(form, form.Button2)
+            Press(form, form.Button1)
+            Assert.Equal(Math.Round(100 * 2598 / 2599, 2), FormDriver.Vertices(stl).Max(Function(v) v(0)), 3)
         End Using
     End Sub
 
