@@ -218,137 +218,209 @@ Public Class Form1
 
         'stlファイル書き込み
         i = FreeFile
-        ' Output mode creates the file or overwrites an existing one.
-        FileOpen(i, stfnamedout, OpenMode.Output)
+        Try
+            ' Output mode creates the file or overwrites an existing one.
+            FileOpen(i, stfnamedout, OpenMode.Output)
 
-        Dim y, y2 As Integer
-        Dim y_y, x, x2, x_x As Integer
-        Dim chouhen As Integer
-        Dim w1, w2 As Double
-        Dim hai As Double
-        Dim w_y, w_y2 As Double
-        Dim kousa_sya, kousa_sya2, kousa_sya3, kousa_sya4 As Double
+            Dim y, y2 As Integer
+            Dim y_y, x, x2, x_x As Integer
+            Dim chouhen As Integer
+            Dim w1, w2 As Double
+            Dim hai As Double
+            Dim w_y, w_y2 As Double
+            Dim kousa_sya, kousa_sya2, kousa_sya3, kousa_sya4 As Double
 
-        Dim sxmin, sxmax, symin As Double
-        Dim daiza_x, daiza_y, chusin_x, chusin_y As Double
-        Dim stgazou As String
-        '三角形１の座標（x、高さ、y）と頂点１からの差
-        Dim ax1, adx2, adx3, ax2, ax3 As Double
-        Dim az1, adz2, adz3, az2, az3 As Double
-        Dim ay1, ady2, ady3, ay2, ay3 As Double
-        '三角形２の座標（x、高さ、y）と頂点１からの差
-        Dim bx1, bdx2, bdx3, bx2, bx3 As Double
-        Dim bz1, bdz2, bdz3, bz2, bz3 As Double
-        Dim by1, bdy2, bdy3, by2, by3 As Double
+            Dim sxmin, sxmax, symin As Double
+            Dim daiza_x, daiza_y, chusin_x, chusin_y As Double
+            Dim stgazou As String
+            '三角形１の座標（x、高さ、y）と頂点１からの差
+            Dim ax1, adx2, adx3, ax2, ax3 As Double
+            Dim az1, adz2, adz3, az2, az3 As Double
+            Dim ay1, ady2, ady3, ay2, ay3 As Double
+            '三角形２の座標（x、高さ、y）と頂点１からの差
+            Dim bx1, bdx2, bdx3, bx2, bx3 As Double
+            Dim bz1, bdz2, bdz3, bz2, bz3 As Double
+            Dim by1, bdy2, bdy3, by2, by3 As Double
 
-        '画像解析
-        For y = 0 To tate
-            stgazou = ""
+            '画像解析
+            For y = 0 To tate
+                stgazou = ""
 
-            For x = 0 To yoko
-                ' c(x, y) holds the relief height in mm for each pixel, as returned by getcolor2.
-                c(x, y) = getcolor2(x, y)
+                For x = 0 To yoko
+                    ' c(x, y) holds the relief height in mm for each pixel, as returned by getcolor2.
+                    c(x, y) = getcolor2(x, y)
 
-            Next x
+                Next x
 
-            ' Progress is refreshed only every 50 rows to limit DoEvents calls.
-            If y Mod 50 = 0 Then
-                Label1.Text = "処理1/3（画像解析中：" & tate + 1 & "行中" & y & "行）"
-                Application.DoEvents()
+                ' Progress is refreshed only every 50 rows to limit DoEvents calls.
+                If y Mod 50 = 0 Then
+                    Label1.Text = "処理1/3（画像解析中：" & tate + 1 & "行中" & y & "行）"
+                    Application.DoEvents()
+                End If
+
+            Next y
+
+            Label1.Text = "処理1/3（画像解析終了 X=" & yoko + 1 & " Y=" & tate & "）"
+            Application.DoEvents()
+
+            '板1の大きさなど
+            x = yoko '画像の大きさ
+            y = tate
+
+            x2 = x
+            y2 = y
+            stmin = Val(mokei.Text)   'mmに変換 '板には縦、横要素のどちらかがこの長さになる
+
+            '長辺の画素数
+            If x > y Then
+                chouhen = x
+            Else
+                chouhen = y
             End If
 
-        Next y
+            ' This leaves sxmax = mokei / chouhen, the mm step per pixel. Example: a 301 × 201 image
+            ' gives x = 300, y = 200 and chouhen = 300. With mokei 150, sty2 = 150 and sxmax = 0.5 mm.
+            sty2 = stmin * x / chouhen
 
-        Label1.Text = "処理1/3（画像解析終了 X=" & yoko + 1 & " Y=" & tate & "）"
-        Application.DoEvents()
+            sxmin = sty2
+            sxmax = sty2 / x
 
-        '板1の大きさなど
-        x = yoko '画像の大きさ
-        y = tate
+            ' sxmin equals sty2, so symin is 1 whenever sty2 is nonzero and heights are not scaled.
+            symin = sty2 / sxmin
 
-        x2 = x
-        y2 = y
-        stmin = Val(mokei.Text)   'mmに変換 '板には縦、横要素のどちらかがこの長さになる
+            '台座の厚さ
+            staatai = Val(dai.Text)
 
-        '長辺の画素数
-        If x > y Then
-            chouhen = x
-        Else
-            chouhen = y
-        End If
+            '台座のxy座標
+            daiza_x = Fix(sxmax * (x - 1) * 100 + 0.5) / 100
+            daiza_y = Fix(sxmax * (y - 1) * 100 + 0.5) / 100
 
-        ' This leaves sxmax = mokei / chouhen, the mm step per pixel. Example: a 301 × 201 image
-        ' gives x = 300, y = 200 and chouhen = 300. With mokei 150, sty2 = 150 and sxmax = 0.5 mm.
-        sty2 = stmin * x / chouhen
+            '台座の中心のxy座標
+            chusin_x = Fix(daiza_x / 2 * 100 + 0.5) / 100
+            chusin_y = Fix(daiza_y / 2 * 100 + 0.5) / 100
 
-        sxmin = sty2
-        sxmax = sty2 / x
+            '高さを指定
+            hai = 1
 
-        ' sxmin equals sty2, so symin is 1 whenever sty2 is nonzero and heights are not scaled.
-        symin = sty2 / sxmin
+            '先頭に書き込む文
+            stfnamedeta = "solid 3d_data"
 
-        '台座の厚さ
-        staatai = Val(dai.Text)
+            PrintLine(i, stfnamedeta)
 
-        '台座のxy座標
-        daiza_x = Fix(sxmax * (x - 1) * 100 + 0.5) / 100
-        daiza_y = Fix(sxmax * (y - 1) * 100 + 0.5) / 100
+            Label1.Text = "処理2/3（模型データ作成中）"
+            Application.DoEvents()
 
-        '台座の中心のxy座標
-        chusin_x = Fix(daiza_x / 2 * 100 + 0.5) / 100
-        chusin_y = Fix(daiza_y / 2 * 100 + 0.5) / 100
+            ' Each pixel cell becomes two triangles. Triangle 1 is top-left, bottom-left, top-right
+            ' and triangle 2 is top-right, bottom-left, bottom-right, so they share the bottom-left to
+            ' top-right diagonal.
+            For y_y = 0 To y - 2 Step 1
+                For x_x = 0 To x - 2 Step 1
+                    '座標設定（左上）
+                    ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
+                    ' Height is the base thickness plus the pixel's mm value, so a background pixel
+                    ' (value 0) sits at the top of the base.
+                    az1 = Fix((staatai + c(x_x, y_y) * symin * hai) * 100 + 0.5) / 100
+                    ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
 
-        '高さを指定
-        hai = 1
+                    '座標設定（左下）
+                    ax2 = ax1
+                    az2 = Fix((staatai + c(x_x, y_y + 1) * symin * hai) * 100 + 0.5) / 100
+                    ay2 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
 
-        '先頭に書き込む文
-        stfnamedeta = "solid 3d_data"
+                    '座標設定（右上）
+                    ax3 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
+                    az3 = Fix((staatai + c(x_x + 1, y_y) * symin * hai) * 100 + 0.5) / 100
+                    ay3 = ay1
 
-        PrintLine(i, stfnamedeta)
+                    '座標と法線の要素
+                    adx2 = ax2 - ax1
+                    adz2 = az2 - az1
+                    ady2 = ay2 - ay1
+                    adx3 = ax3 - ax1
+                    adz3 = az3 - az1
+                    ady3 = ay3 - ay1
 
-        Label1.Text = "処理2/3（模型データ作成中）"
-        Application.DoEvents()
+                    '法線のベクトルを計算（x z y）
+                    kousa_sya = adz2 * ady3 - ady2 * adz3
+                    kousa_sya2 = ady2 * adx3 - adx2 * ady3
 
-        ' Each pixel cell becomes two triangles. Triangle 1 is top-left, bottom-left, top-right
-        ' and triangle 2 is top-right, bottom-left, bottom-right, so they share the bottom-left to
-        ' top-right diagonal.
-        For y_y = 0 To y - 2 Step 1
-            For x_x = 0 To x - 2 Step 1
-                '座標設定（左上）
-                ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
-                ' Height is the base thickness plus the pixel's mm value, so a background pixel
-                ' (value 0) sits at the top of the base.
-                az1 = Fix((staatai + c(x_x, y_y) * symin * hai) * 100 + 0.5) / 100
+                    w1 = adx2 * adz3 - adz2 * adx3
+
+                    'ベクトル計算
+                    w_y = System.Math.Sqrt(kousa_sya ^ 2 + kousa_sya2 ^ 2 + w1 ^ 2)
+
+                    '三角形２（右上、左下、右下）
+                    bx1 = ax3
+                    bz1 = az3
+                    by1 = ay3
+                    bx2 = ax2
+                    bz2 = az2
+                    by2 = ay2
+                    bx3 = bx1
+                    bz3 = Fix((staatai + c(x_x + 1, y_y + 1) * symin * hai) * 100 + 0.5) / 100
+                    by3 = ay2
+
+                    '座標と法線の要素
+                    bdx2 = bx2 - bx1
+                    bdz2 = bz2 - bz1
+                    bdy2 = by2 - by1
+                    bdx3 = bx3 - bx1
+                    bdz3 = bz3 - bz1
+                    bdy3 = by3 - by1
+
+                    '法線のベクトルを計算（x z y）
+                    kousa_sya3 = bdz2 * bdy3 - bdy2 * bdz3
+                    kousa_sya4 = bdy2 * bdx3 - bdx2 * bdy3
+
+                    w2 = bdx2 * bdz3 - bdz2 * bdx3
+
+                    'ベクトル計算
+                    w_y2 = System.Math.Sqrt(kousa_sya3 ^ 2 + kousa_sya4 ^ 2 + w2 ^ 2)
+
+                    '書き込み既定文
+                    stgazou = vbTab & "facet normal " & kousa_sya / w_y & " " & kousa_sya2 / w_y & " " & w1 / w_y & vbCrLf
+                    stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                    ' Vertices are written as x, height, y, so the second STL coordinate is the
+                    ' vertical one. The fixed wall and bottom normals below use the same order.
+                    stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
+                    stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
+                    stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
+                    stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                    stgazou += vbTab & "endfacet" & vbCrLf
+
+                    stgazou += vbTab & "facet normal " & kousa_sya3 / w_y2 & " " & kousa_sya4 / w_y2 & " " & w2 / w_y2 & vbCrLf
+                    stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                    stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
+                    stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
+                    stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
+                    stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                    stgazou += vbTab & "endfacet" & vbCrLf
+
+                    PrintLine(i, stgazou)
+
+                Next x_x
+
+                If y_y Mod 50 = 0 Then
+                    Label1.Text = "処理2/3（模型データ作成中：" & y & "行中" & y_y & "行）"
+                    Application.DoEvents()
+                End If
+
+            Next y_y
+
+            'x=0の側面と底面
+            For y_y = 0 To y - 2 Step 1
+                ax1 = 0
+                az1 = Fix((staatai + c(0, y_y) * symin * hai) * 100 + 0.5) / 100
                 ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
 
-                '座標設定（左下）
-                ax2 = ax1
-                az2 = Fix((staatai + c(x_x, y_y + 1) * symin * hai) * 100 + 0.5) / 100
-                ay2 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
+                ax2 = 0
+                az2 = 0
+                ay2 = ay1
 
-                '座標設定（右上）
-                ax3 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
-                az3 = Fix((staatai + c(x_x + 1, y_y) * symin * hai) * 100 + 0.5) / 100
-                ay3 = ay1
+                ax3 = 0
+                az3 = Fix((staatai + c(0, y_y + 1) * symin * hai) * 100 + 0.5) / 100
+                ay3 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
 
-                '座標と法線の要素
-                adx2 = ax2 - ax1
-                adz2 = az2 - az1
-                ady2 = ay2 - ay1
-                adx3 = ax3 - ax1
-                adz3 = az3 - az1
-                ady3 = ay3 - ay1
-
-                '法線のベクトルを計算（x z y）
-                kousa_sya = adz2 * ady3 - ady2 * adz3
-                kousa_sya2 = ady2 * adx3 - adx2 * ady3
-
-                w1 = adx2 * adz3 - adz2 * adx3
-
-                'ベクトル計算
-                w_y = System.Math.Sqrt(kousa_sya ^ 2 + kousa_sya2 ^ 2 + w1 ^ 2)
-
-                '三角形２（右上、左下、右下）
                 bx1 = ax3
                 bz1 = az3
                 by1 = ay3
@@ -356,38 +428,19 @@ Public Class Form1
                 bz2 = az2
                 by2 = ay2
                 bx3 = bx1
-                bz3 = Fix((staatai + c(x_x + 1, y_y + 1) * symin * hai) * 100 + 0.5) / 100
-                by3 = ay2
-
-                '座標と法線の要素
-                bdx2 = bx2 - bx1
-                bdz2 = bz2 - bz1
-                bdy2 = by2 - by1
-                bdx3 = bx3 - bx1
-                bdz3 = bz3 - bz1
-                bdy3 = by3 - by1
-
-                '法線のベクトルを計算（x z y）
-                kousa_sya3 = bdz2 * bdy3 - bdy2 * bdz3
-                kousa_sya4 = bdy2 * bdx3 - bdx2 * bdy3
-
-                w2 = bdx2 * bdz3 - bdz2 * bdx3
-
-                'ベクトル計算
-                w_y2 = System.Math.Sqrt(kousa_sya3 ^ 2 + kousa_sya4 ^ 2 + w2 ^ 2)
+                bz3 = 0
+                by3 = by1
 
                 '書き込み既定文
-                stgazou = vbTab & "facet normal " & kousa_sya / w_y & " " & kousa_sya2 / w_y & " " & w1 / w_y & vbCrLf
+                stgazou = vbTab & "facet normal -1 0 0" & vbCrLf
                 stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-                ' Vertices are written as x, height, y, so the second STL coordinate is the
-                ' vertical one. The fixed wall and bottom normals below use the same order.
                 stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
                 stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
                 stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
                 stgazou += vbTab & vbTab & "endloop" & vbCrLf
                 stgazou += vbTab & "endfacet" & vbCrLf
 
-                stgazou += vbTab & "facet normal " & kousa_sya3 / w_y2 & " " & kousa_sya4 / w_y2 & " " & w2 / w_y2 & vbCrLf
+                stgazou += vbTab & "facet normal -1 0 0" & vbCrLf
                 stgazou += vbTab & vbTab & "outer loop" & vbCrLf
                 stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
                 stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
@@ -395,285 +448,238 @@ Public Class Form1
                 stgazou += vbTab & vbTab & "endloop" & vbCrLf
                 stgazou += vbTab & "endfacet" & vbCrLf
 
+                '底面書き込み
+                stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                PrintLine(i, stgazou)
+
+            Next y_y
+
+            Label1.Text = "処理3/3（模型データ作成中：左面作成）"
+            Application.DoEvents()
+
+            'x=最大の側面と底面
+            For y_y = 0 To y - 2 Step 1
+                ax1 = daiza_x
+                az1 = Fix((staatai + c(x - 1, y_y) * symin * hai) * 100 + 0.5) / 100
+                ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
+
+                ax2 = ax1
+                az2 = 0
+                ay2 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
+
+                ax3 = ax1
+                az3 = 0
+                ay3 = ay1
+
+                bx1 = ax1
+                bz1 = az1
+                by1 = ay1
+                bx2 = ax1
+                bz2 = Fix((staatai + c(x - 1, y_y + 1) * symin * hai) * 100 + 0.5) / 100
+                by2 = ay2
+                bx3 = ax1
+                bz3 = 0
+                by3 = ay2
+
+                '書き込み既定文
+                stgazou = vbTab & "facet normal 1 0 0" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                stgazou += vbTab & "facet normal 1 0 0" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                '底面書き込み
+                stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                PrintLine(i, stgazou)
+
+            Next y_y
+
+            Label1.Text = "処理3/3（模型データ作成中：右面作成）"
+            Application.DoEvents()
+
+            'y=0の側面と底面
+            For x_x = 0 To x - 2 Step 1
+                ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
+                az1 = Fix((staatai + c(x_x, 0) * symin * hai) * 100 + 0.5) / 100
+                ay1 = 0
+
+                ax2 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
+                az2 = 0
+                ay2 = 0
+
+                ax3 = ax1
+                az3 = 0
+                ay3 = 0
+
+                bx1 = ax1
+                bz1 = az1
+                by1 = 0
+                bx2 = ax2
+                bz2 = Fix((staatai + c(x_x + 1, 0) * symin * hai) * 100 + 0.5) / 100
+                by2 = 0
+                bx3 = ax2
+                bz3 = 0
+                by3 = 0
+
+                '書き込み既定文
+                stgazou = vbTab & "facet normal 0 0 -1" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                stgazou += vbTab & "facet normal 0 0 -1" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                '底面書き込み
+                stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
                 PrintLine(i, stgazou)
 
             Next x_x
 
-            If y_y Mod 50 = 0 Then
-                Label1.Text = "処理2/3（模型データ作成中：" & y & "行中" & y_y & "行）"
-                Application.DoEvents()
+            Label1.Text = "処理3/3（模型データ作成中：奥面作成）"
+            Application.DoEvents()
+
+            'y=最大の側面と底面
+            For x_x = 0 To x - 2 Step 1
+                ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
+                az1 = Fix((staatai + c(x_x, y - 1) * symin * hai) * 100 + 0.5) / 100
+                ay1 = daiza_y
+
+                ax2 = ax1
+                az2 = 0
+                ay2 = ay1
+
+                ax3 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
+                az3 = Fix((staatai + c(x_x + 1, y - 1) * symin * hai) * 100 + 0.5) / 100
+                ay3 = ay1
+
+                bx1 = ax3
+                bz1 = az3
+                by1 = ay1
+                bx2 = ax2
+                bz2 = 0
+                by2 = ay1
+                bx3 = ax3
+                bz3 = 0
+                by3 = ay1
+
+                '書き込み既定文
+                stgazou = vbTab & "facet normal 0 0 1" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                stgazou += vbTab & "facet normal 0 0 1" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                '底面書き込み
+                stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
+                stgazou += vbTab & vbTab & "outer loop" & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
+                stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
+                stgazou += vbTab & vbTab & "endloop" & vbCrLf
+                stgazou += vbTab & "endfacet" & vbCrLf
+
+                PrintLine(i, stgazou)
+            Next x_x
+
+
+            Label1.Text = "処理3/3（模型データ作成中：前面作成）"
+            Application.DoEvents()
+
+            '最後に書き込む文
+            stgazou = "endsolid"
+
+            PrintLine(i, stgazou)
+
+            Label1.Text = "処理終了　" & x + 1 & "×" & y + 1 & "：STLファイルを作成しました。" & vbCrLf
+            Application.DoEvents()
+        Catch ex As Exception
+            ' A height that is not a number, for one, ends the run here with its message.
+            MessageBox.Show(ex.Message, "STLファイルを作成できません")
+            Exit Sub
+        Finally
+            FileClose(i)
+
+            'グレーアウトを戻す
+            Button1.Enabled = True
+            Button2.Enabled = True
+            Button6.Enabled = True
+            ' Colour controls come back only when mono is off, which matches mono_CheckedChanged.
+            If mono.Checked = False Then
+                Button3.Enabled = True
+                Button4.Enabled = True
+                Button5.Enabled = True
+                c1_r.Enabled = True
+                c1_g.Enabled = True
+                c1_b.Enabled = True
+                c1_mm.Enabled = True
+                c2_r.Enabled = True
+                c2_g.Enabled = True
+                c2_b.Enabled = True
+                c2_mm.Enabled = True
+                c3_r.Enabled = True
+                c3_g.Enabled = True
+                c3_b.Enabled = True
+                c3_mm.Enabled = True
             End If
+            mokei.Enabled = True
+            dai.Enabled = True
+            mono.Enabled = True
+            mono_mm.Enabled = True
+            f_in.Enabled = True
+            f_out.Enabled = True
 
-        Next y_y
-
-        'x=0の側面と底面
-        For y_y = 0 To y - 2 Step 1
-            ax1 = 0
-            az1 = Fix((staatai + c(0, y_y) * symin * hai) * 100 + 0.5) / 100
-            ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
-
-            ax2 = 0
-            az2 = 0
-            ay2 = ay1
-
-            ax3 = 0
-            az3 = Fix((staatai + c(0, y_y + 1) * symin * hai) * 100 + 0.5) / 100
-            ay3 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
-
-            bx1 = ax3
-            bz1 = az3
-            by1 = ay3
-            bx2 = ax2
-            bz2 = az2
-            by2 = ay2
-            bx3 = bx1
-            bz3 = 0
-            by3 = by1
-
-            '書き込み既定文
-            stgazou = vbTab & "facet normal -1 0 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            stgazou += vbTab & "facet normal -1 0 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            '底面書き込み
-            stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            PrintLine(i, stgazou)
-
-        Next y_y
-
-        Label1.Text = "処理3/3（模型データ作成中：左面作成）"
-        Application.DoEvents()
-
-        'x=最大の側面と底面
-        For y_y = 0 To y - 2 Step 1
-            ax1 = daiza_x
-            az1 = Fix((staatai + c(x - 1, y_y) * symin * hai) * 100 + 0.5) / 100
-            ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
-
-            ax2 = ax1
-            az2 = 0
-            ay2 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
-
-            ax3 = ax1
-            az3 = 0
-            ay3 = ay1
-
-            bx1 = ax1
-            bz1 = az1
-            by1 = ay1
-            bx2 = ax1
-            bz2 = Fix((staatai + c(x - 1, y_y + 1) * symin * hai) * 100 + 0.5) / 100
-            by2 = ay2
-            bx3 = ax1
-            bz3 = 0
-            by3 = ay2
-
-            '書き込み既定文
-            stgazou = vbTab & "facet normal 1 0 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            stgazou += vbTab & "facet normal 1 0 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            '底面書き込み
-            stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            PrintLine(i, stgazou)
-
-        Next y_y
-
-        Label1.Text = "処理3/3（模型データ作成中：右面作成）"
-        Application.DoEvents()
-
-        'y=0の側面と底面
-        For x_x = 0 To x - 2 Step 1
-            ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
-            az1 = Fix((staatai + c(x_x, 0) * symin * hai) * 100 + 0.5) / 100
-            ay1 = 0
-
-            ax2 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
-            az2 = 0
-            ay2 = 0
-
-            ax3 = ax1
-            az3 = 0
-            ay3 = 0
-
-            bx1 = ax1
-            bz1 = az1
-            by1 = 0
-            bx2 = ax2
-            bz2 = Fix((staatai + c(x_x + 1, 0) * symin * hai) * 100 + 0.5) / 100
-            by2 = 0
-            bx3 = ax2
-            bz3 = 0
-            by3 = 0
-
-            '書き込み既定文
-            stgazou = vbTab & "facet normal 0 0 -1" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            stgazou += vbTab & "facet normal 0 0 -1" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            '底面書き込み
-            stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            PrintLine(i, stgazou)
-
-        Next x_x
-
-        Label1.Text = "処理3/3（模型データ作成中：奥面作成）"
-        Application.DoEvents()
-
-        'y=最大の側面と底面
-        For x_x = 0 To x - 2 Step 1
-            ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
-            az1 = Fix((staatai + c(x_x, y - 1) * symin * hai) * 100 + 0.5) / 100
-            ay1 = daiza_y
-
-            ax2 = ax1
-            az2 = 0
-            ay2 = ay1
-
-            ax3 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
-            az3 = Fix((staatai + c(x_x + 1, y - 1) * symin * hai) * 100 + 0.5) / 100
-            ay3 = ay1
-
-            bx1 = ax3
-            bz1 = az3
-            by1 = ay1
-            bx2 = ax2
-            bz2 = 0
-            by2 = ay1
-            bx3 = ax3
-            bz3 = 0
-            by3 = ay1
-
-            '書き込み既定文
-            stgazou = vbTab & "facet normal 0 0 1" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax1 & " " & az1 & " " & ay1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax2 & " " & az2 & " " & ay2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & ax3 & " " & az3 & " " & ay3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            stgazou += vbTab & "facet normal 0 0 1" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx1 & " " & bz1 & " " & by1 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            '底面書き込み
-            stgazou += vbTab & "facet normal 0 -1 0" & vbCrLf
-            stgazou += vbTab & vbTab & "outer loop" & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & chusin_x & " 0 " & chusin_y & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx3 & " " & bz3 & " " & by3 & vbCrLf
-            stgazou += vbTab & vbTab & vbTab & " vertex " & bx2 & " " & bz2 & " " & by2 & vbCrLf
-            stgazou += vbTab & vbTab & "endloop" & vbCrLf
-            stgazou += vbTab & "endfacet" & vbCrLf
-
-            PrintLine(i, stgazou)
-        Next x_x
-
-
-        Label1.Text = "処理3/3（模型データ作成中：前面作成）"
-        Application.DoEvents()
-
-        '最後に書き込む文
-        stgazou = "endsolid"
-
-        PrintLine(i, stgazou)
-
-        FileClose(i)
-
-        Label1.Text = "処理終了　" & x + 1 & "×" & y + 1 & "：STLファイルを作成しました。" & vbCrLf
-        Application.DoEvents()
-
-        'グレーアウトを戻す
-        Button1.Enabled = True
-        Button2.Enabled = True
-        Button6.Enabled = True
-        ' Colour controls come back only when mono is off, which matches mono_CheckedChanged.
-        If mono.Checked = False Then
-            Button3.Enabled = True
-            Button4.Enabled = True
-            Button5.Enabled = True
-            c1_r.Enabled = True
-            c1_g.Enabled = True
-            c1_b.Enabled = True
-            c1_mm.Enabled = True
-            c2_r.Enabled = True
-            c2_g.Enabled = True
-            c2_b.Enabled = True
-            c2_mm.Enabled = True
-            c3_r.Enabled = True
-            c3_g.Enabled = True
-            c3_b.Enabled = True
-            c3_mm.Enabled = True
-        End If
-        mokei.Enabled = True
-        dai.Enabled = True
-        mono.Enabled = True
-        mono_mm.Enabled = True
-        f_in.Enabled = True
-        f_out.Enabled = True
-
-        Application.DoEvents()
+            Application.DoEvents()
+        End Try
 
         MessageBox.Show("STLファイルを作成しました。", "作成終了")
 

@@ -46,6 +46,16 @@ Public Class StlRuleTests
             form.c3_r.Text = ""
             Assert.Contains("作成終了: STLファイルを作成しました。", Press(form, form.Button1))
             Assert.Equal(Enumerable.Repeat("999", 6), {form.c2_r.Text, form.c2_g.Text, form.c2_b.Text, form.c3_r.Text, form.c3_g.Text, form.c3_b.Text})
+
+            ' A height that is not a number stops the run with its message; the file is closed and the form is usable again.
+            form.c1_mm.Text = "abc"
+            Dim said = Press(form, form.Button1)
+            Assert.Contains(said, Function(s) s.StartsWith("STLファイルを作成できません: "))
+            Assert.DoesNotContain("作成終了: STLファイルを作成しました。", said)
+            Assert.True(form.Button1.Enabled AndAlso form.c1_mm.Enabled AndAlso form.f_out.Enabled)
+            form.c1_mm.Text = "1.2"
+            Assert.Contains("作成終了: STLファイルを作成しました。", Press(form, form.Button1))
+            Assert.EndsWith("endsolid", File.ReadAllText(stl).TrimEnd())
         End Using
     End Sub
 
