@@ -834,16 +834,30 @@ Public Class Form1
             End If
 
             t2goukei = Val(c2_r.Text) + Val(c2_g.Text) + Val(c2_b.Text)
-            t2r2 = c2_r.Text / t2goukei
-            t2g2 = c2_g.Text / t2goukei
-            t2b2 = c2_b.Text / t2goukei
+
+            ' A black colour 2 or 3 falls back to equal thirds as colour 1 does.
+            If t2goukei = 0 Then
+                t2r2 = 0.33333
+                t2g2 = 0.33333
+                t2b2 = 0.33333
+            Else
+                t2r2 = c2_r.Text / t2goukei
+                t2g2 = c2_g.Text / t2goukei
+                t2b2 = c2_b.Text / t2goukei
+            End If
 
             st_c2 = pic_col.R / pic_goukei * t2r2 + pic_col.G / pic_goukei * t2g2 + pic_col.B / pic_goukei * t2b2
 
             t3goukei = Val(c3_r.Text) + Val(c3_g.Text) + Val(c3_b.Text)
-            t3r2 = c3_r.Text / t3goukei
-            t3g2 = c3_g.Text / t3goukei
-            t3b2 = c3_b.Text / t3goukei
+            If t3goukei = 0 Then
+                t3r2 = 0.33333
+                t3g2 = 0.33333
+                t3b2 = 0.33333
+            Else
+                t3r2 = c3_r.Text / t3goukei
+                t3g2 = c3_g.Text / t3goukei
+                t3b2 = c3_b.Text / t3goukei
+            End If
 
             st_c3 = pic_col.R / pic_goukei * t3r2 + pic_col.G / pic_goukei * t3g2 + pic_col.B / pic_goukei * t3b2
         End If

@@ -6,18 +6,24 @@ Public Class StlRuleTests
         ' 11 pixels wide at 150 mm: 15 mm a pixel, on a 0.2 mm base.
         Using form = NewForm()
             Dim stl = Ready(form, MakeImage(NewFolder(), 11, 6,
-                Pixel(2, 2, Color.Red), Pixel(4, 2, Color.Blue), Pixel(6, 2, Color.Black), Pixel(8, 2, Color.FromArgb(240, 240, 240))))
-            Dim heights = Function() As Double()
+                Pixel(2, 2, Color.Red), Pixel(4, 2, Color.Blue), Pixel(6, 2, Color.Black), Pixel(8, 2, Color.FromArgb(240, 240, 240)), Pixel(2, 4, Color.FromArgb(40, 40, 60))))
+            Dim heights = Function(row As Integer) As Double()
                               Press(form, form.Button1)
                               Dim vertices = FormDriver.Vertices(stl)
-                              Return {2, 4, 6, 8}.Select(Function(x) Math.Round(HeightAt(vertices, x * 15, 30), 2)).ToArray()
+                              Return {2, 4, 6, 8}.Select(Function(x) Math.Round(HeightAt(vertices, x * 15, row * 15), 2)).ToArray()
                           End Function
 
             ' Red takes colour 3's 1.7 mm, blue colour 2's 0.7, black colour 1's 1.2; near white stays.
-            Assert.Equal({1.9, 0.9, 1.4, 0.2}, heights())
+            Assert.Equal({1.9, 0.9, 1.4, 0.2}, heights(2))
 
             form.mono.Checked = True
-            Assert.Equal({1.7, 1.7, 1.7, 0.2}, heights())
+            Assert.Equal({1.7, 1.7, 1.7, 0.2}, heights(2))
+
+            ' With colour 1 green, a black colour 2 counts as equal thirds, as a black colour 1 does, and takes the bluish grey.
+            form.mono.Checked = False
+            form.c1_r.Text = "0" : form.c1_g.Text = "160" : form.c1_b.Text = "0"
+            form.c2_r.Text = "0" : form.c2_g.Text = "0" : form.c2_b.Text = "0"
+            Assert.Equal(0.9, heights(4)(0))
         End Using
     End Sub
 
