@@ -152,7 +152,7 @@ Public Class Form1
         '色２指定がされていないときの処理
         If Trim(c2_r.Text) = "" Or Trim(c2_g.Text) = "" Or Trim(c2_b.Text) = "" Then
             ' A colour left blank gets 999 in every channel, so the numeric sums and divisions in
-            ' getcolor2 have a value. Its channel proportions then become 999 / 2997 = 1/3 each.
+            ' getcolor2 have a value. getcolor2 knows it by that value and never matches it.
             c2_r.Text = 999
             c2_g.Text = 999
             c2_b.Text = 999
@@ -847,6 +847,8 @@ Public Class Form1
             End If
 
             st_c2 = pic_col.R / pic_goukei * t2r2 + pic_col.G / pic_goukei * t2g2 + pic_col.B / pic_goukei * t2b2
+            ' A colour left blank (999 in each channel, from Button1_Click) scores below any other.
+            If t2goukei = 999 * 3 Then st_c2 = -1
 
             t3goukei = Val(c3_r.Text) + Val(c3_g.Text) + Val(c3_b.Text)
             If t3goukei = 0 Then
@@ -860,6 +862,7 @@ Public Class Form1
             End If
 
             st_c3 = pic_col.R / pic_goukei * t3r2 + pic_col.G / pic_goukei * t3g2 + pic_col.B / pic_goukei * t3b2
+            If t3goukei = 999 * 3 Then st_c3 = -1
         End If
 
         ' This sums each channel's distance from 255, and 50 or less counts as white background.

@@ -24,6 +24,10 @@ Public Class StlRuleTests
             form.c1_r.Text = "0" : form.c1_g.Text = "160" : form.c1_b.Text = "0"
             form.c2_r.Text = "0" : form.c2_g.Text = "0" : form.c2_b.Text = "0"
             Assert.Equal(0.9, heights(4)(0))
+
+            ' With colours 2 and 3 left blank, red can only take colour 1's 1.2 mm.
+            form.c2_r.Text = "" : form.c3_r.Text = ""
+            Assert.Equal(1.4, heights(2)(0))
         End Using
     End Sub
 
