@@ -14,6 +14,8 @@ Public Class Form1
         Dim pic_col As Color
 
         bmp = PictureBox1.Image
+        ' Before an image is loaded the empty box has nothing to pick.
+        If bmp Is Nothing Then Exit Sub
 
         ' PictureBox1 uses SizeMode AutoSize, so the control matches the image size and mouse
         ' coordinates are image pixel coordinates.

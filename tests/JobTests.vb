@@ -39,8 +39,12 @@ Public Class JobTests
     Public Sub Button3ThenAClickOnTheImagePicksColour1()
         Dim picked = Color.FromArgb(10, 200, 30)
         Using form = NewForm()
-            Ready(form, MakeImage(NewFolder(), 5, 4, Pixel(2, 1, picked)))
             form.Button3.PerformClick()
+            ' A click on the box before an image is loaded picks nothing.
+            Raise(form.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 2, 1, 0))
+            Assert.Equal("136", form.c1_r.Text)
+
+            Ready(form, MakeImage(NewFolder(), 5, 4, Pixel(2, 1, picked)))
             Raise(form.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 2, 1, 0))
 
             Assert.Equal({"10", "200", "30"}, {form.c1_r.Text, form.c1_g.Text, form.c1_b.Text})
