@@ -65,6 +65,8 @@ Public Class Form1
 
             Try
                 hAni = Image.FromFile(f_in.Text)
+                ' The image it replaces is released, and with it its file.
+                If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
                 PictureBox1.Image = hAni
                 Dim yoko As Integer
                 Dim tate As Integer
@@ -977,6 +979,7 @@ Public Class Form1
 
             Try
                 hAni = Image.FromFile(f_in.Text)
+                If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
                 PictureBox1.Image = hAni
                 Dim yoko As Integer
                 Dim tate As Integer
