@@ -8,7 +8,6 @@ Public Class Form1
 
     '画像マップをクリックしたとき
     Private Sub PictureBox1_MouseDown1(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
-        Dim g2 As Graphics
         Dim bmp As Bitmap
 
         Dim pic_col As Color
@@ -226,8 +225,8 @@ Public Class Form1
             ' Output mode creates the file or overwrites an existing one.
             FileOpen(i, stfnamedout, OpenMode.Output)
 
-            Dim y, y2 As Integer
-            Dim y_y, x, x2, x_x As Integer
+            Dim y As Integer
+            Dim y_y, x, x_x As Integer
             Dim chouhen As Integer
             Dim w1, w2 As Double
             Dim hai As Double
@@ -271,8 +270,6 @@ Public Class Form1
             x = yoko '画像の大きさ
             y = tate
 
-            x2 = x
-            y2 = y
             stmin = Val(mokei.Text)   'mmに変換 '板には縦、横要素のどちらかがこの長さになる
 
             '長辺の画素数
@@ -697,15 +694,13 @@ Public Class Form1
         Dim pic_col As Color
         Dim tyousei As Double
         Dim stcolor_H1, stcolor_H2, stcolor_H3 As Double
-        Dim stcolor_H4, stcolor_H5, stcolor_H6 As Double
+        Dim stcolor_H4 As Double
         Dim stcolor_S1, stcolor_S2, stcolor_S3 As Double
-        Dim stcolor_S4, stcolor_S5, stcolor_S6 As Double
+        Dim stcolor_S4 As Double
         Dim stcolor_B1, stcolor_B2, stcolor_B3 As Double
-        Dim stcolor_B4, stcolor_B5, stcolor_B6 As Double
+        Dim stcolor_B4 As Double
 
         Dim st_c1, st_c2, st_c3 As Double
-
-        Const tyousei_num As Integer = 200            '何色までを同色とみなすか
 
         bmp = PictureBox1.Image
 
@@ -782,24 +777,13 @@ Public Class Form1
         Dim bmp As Bitmap
         Dim pic_col As Color
         Dim tyousei As Double
-        Dim stcolor_H1, stcolor_H2, stcolor_H3 As Double
-        Dim stcolor_H4, stcolor_H5, stcolor_H6 As Double
-        Dim stcolor_S1, stcolor_S2, stcolor_S3 As Double
-        Dim stcolor_S4, stcolor_S5, stcolor_S6 As Double
-        Dim stcolor_B1, stcolor_B2, stcolor_B3 As Double
-        Dim stcolor_B4, stcolor_B5, stcolor_B6 As Double
         Dim t1goukei, t2goukei, t3goukei As Double
         Dim pic_goukei As Double
-        Dim t1r, t2r, t3r As Double
-        Dim t1g, t2g, t3g As Double
-        Dim t1b, t2b, t3b As Double
         Dim t1r2, t2r2, t3r2 As Double
         Dim t1g2, t2g2, t3g2 As Double
         Dim t1b2, t2b2, t3b2 As Double
 
         Dim st_c1, st_c2, st_c3 As Double
-
-        Const tyousei_num As Integer = 200            '何色までを同色とみなすか
 
         bmp = PictureBox1.Image
 
