@@ -212,7 +212,7 @@ Public Class Form1
         ' One entry for each pixel of the image.
         Dim c(0 To yoko, 0 To tate) As Double
         Dim staatai As Double
-        Dim stmin, sty2 As Double
+        Dim chouhen_mm, yoko_mm As Double
         Dim stfnamedeta As String
         Dim stfnamedout As String
         Dim i As Integer 'ファイル用
@@ -233,7 +233,7 @@ Public Class Form1
             Dim w_y, w_y2 As Double
             Dim kousa_sya, kousa_sya2, kousa_sya3, kousa_sya4 As Double
 
-            Dim sxmin, sxmax, symin As Double
+            Dim pixel_mm, height_scale As Double
             Dim daiza_x, daiza_y, chusin_x, chusin_y As Double
             Dim stgazou As String
             '三角形１の座標（x、高さ、y）と頂点１からの差
@@ -270,7 +270,7 @@ Public Class Form1
             x = yoko '画像の大きさ
             y = tate
 
-            stmin = Val(mokei.Text)   'mmに変換 '板には縦、横要素のどちらかがこの長さになる
+            chouhen_mm = Val(mokei.Text)   'mmに変換 '板には縦、横要素のどちらかがこの長さになる
 
             '長辺の画素数
             If x > y Then
@@ -279,22 +279,22 @@ Public Class Form1
                 chouhen = y
             End If
 
-            ' This leaves sxmax = mokei / chouhen, the mm step per pixel. Example: a 301 × 201 image
-            ' gives x = 300, y = 200 and chouhen = 300. With mokei 150, sty2 = 150 and sxmax = 0.5 mm.
-            sty2 = stmin * x / chouhen
+            ' This leaves pixel_mm = mokei / chouhen, the mm step per pixel. Example: a 301 × 201
+            ' image gives x = 300, y = 200 and chouhen = 300. With mokei 150, yoko_mm = 150 and
+            ' pixel_mm = 0.5 mm.
+            yoko_mm = chouhen_mm * x / chouhen
 
-            sxmin = sty2
-            sxmax = sty2 / x
+            pixel_mm = yoko_mm / x
 
-            ' sxmin equals sty2, so symin is 1 whenever sty2 is nonzero and heights are not scaled.
-            symin = sty2 / sxmin
+            ' height_scale is 1 whenever yoko_mm is nonzero, so heights are not scaled.
+            height_scale = yoko_mm / yoko_mm
 
             '台座の厚さ
             staatai = Val(dai.Text)
 
             '台座のxy座標
-            daiza_x = Fix(sxmax * (x - 1) * 100 + 0.5) / 100
-            daiza_y = Fix(sxmax * (y - 1) * 100 + 0.5) / 100
+            daiza_x = Fix(pixel_mm * (x - 1) * 100 + 0.5) / 100
+            daiza_y = Fix(pixel_mm * (y - 1) * 100 + 0.5) / 100
 
             '台座の中心のxy座標
             chusin_x = Fix(daiza_x / 2 * 100 + 0.5) / 100
@@ -317,20 +317,20 @@ Public Class Form1
             For y_y = 0 To y - 2 Step 1
                 For x_x = 0 To x - 2 Step 1
                     '座標設定（左上）
-                    ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
+                    ax1 = Fix(pixel_mm * x_x * 100 + 0.5) / 100
                     ' Height is the base thickness plus the pixel's mm value, so a background pixel
                     ' (value 0) sits at the top of the base.
-                    az1 = Fix((staatai + c(x_x, y_y) * symin * hai) * 100 + 0.5) / 100
-                    ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
+                    az1 = Fix((staatai + c(x_x, y_y) * height_scale * hai) * 100 + 0.5) / 100
+                    ay1 = Fix(pixel_mm * y_y * 100 + 0.5) / 100
 
                     '座標設定（左下）
                     ax2 = ax1
-                    az2 = Fix((staatai + c(x_x, y_y + 1) * symin * hai) * 100 + 0.5) / 100
-                    ay2 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
+                    az2 = Fix((staatai + c(x_x, y_y + 1) * height_scale * hai) * 100 + 0.5) / 100
+                    ay2 = Fix(pixel_mm * (y_y + 1) * 100 + 0.5) / 100
 
                     '座標設定（右上）
-                    ax3 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
-                    az3 = Fix((staatai + c(x_x + 1, y_y) * symin * hai) * 100 + 0.5) / 100
+                    ax3 = Fix(pixel_mm * (x_x + 1) * 100 + 0.5) / 100
+                    az3 = Fix((staatai + c(x_x + 1, y_y) * height_scale * hai) * 100 + 0.5) / 100
                     ay3 = ay1
 
                     '座標と法線の要素
@@ -358,7 +358,7 @@ Public Class Form1
                     bz2 = az2
                     by2 = ay2
                     bx3 = bx1
-                    bz3 = Fix((staatai + c(x_x + 1, y_y + 1) * symin * hai) * 100 + 0.5) / 100
+                    bz3 = Fix((staatai + c(x_x + 1, y_y + 1) * height_scale * hai) * 100 + 0.5) / 100
                     by3 = ay2
 
                     '座標と法線の要素
@@ -411,16 +411,16 @@ Public Class Form1
             'x=0の側面と底面
             For y_y = 0 To y - 2 Step 1
                 ax1 = 0
-                az1 = Fix((staatai + c(0, y_y) * symin * hai) * 100 + 0.5) / 100
-                ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
+                az1 = Fix((staatai + c(0, y_y) * height_scale * hai) * 100 + 0.5) / 100
+                ay1 = Fix(pixel_mm * y_y * 100 + 0.5) / 100
 
                 ax2 = 0
                 az2 = 0
                 ay2 = ay1
 
                 ax3 = 0
-                az3 = Fix((staatai + c(0, y_y + 1) * symin * hai) * 100 + 0.5) / 100
-                ay3 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
+                az3 = Fix((staatai + c(0, y_y + 1) * height_scale * hai) * 100 + 0.5) / 100
+                ay3 = Fix(pixel_mm * (y_y + 1) * 100 + 0.5) / 100
 
                 bx1 = ax3
                 bz1 = az3
@@ -468,12 +468,12 @@ Public Class Form1
             'x=最大の側面と底面
             For y_y = 0 To y - 2 Step 1
                 ax1 = daiza_x
-                az1 = Fix((staatai + c(x - 1, y_y) * symin * hai) * 100 + 0.5) / 100
-                ay1 = Fix(sxmax * y_y * 100 + 0.5) / 100
+                az1 = Fix((staatai + c(x - 1, y_y) * height_scale * hai) * 100 + 0.5) / 100
+                ay1 = Fix(pixel_mm * y_y * 100 + 0.5) / 100
 
                 ax2 = ax1
                 az2 = 0
-                ay2 = Fix(sxmax * (y_y + 1) * 100 + 0.5) / 100
+                ay2 = Fix(pixel_mm * (y_y + 1) * 100 + 0.5) / 100
 
                 ax3 = ax1
                 az3 = 0
@@ -483,7 +483,7 @@ Public Class Form1
                 bz1 = az1
                 by1 = ay1
                 bx2 = ax1
-                bz2 = Fix((staatai + c(x - 1, y_y + 1) * symin * hai) * 100 + 0.5) / 100
+                bz2 = Fix((staatai + c(x - 1, y_y + 1) * height_scale * hai) * 100 + 0.5) / 100
                 by2 = ay2
                 bx3 = ax1
                 bz3 = 0
@@ -524,11 +524,11 @@ Public Class Form1
 
             'y=0の側面と底面
             For x_x = 0 To x - 2 Step 1
-                ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
-                az1 = Fix((staatai + c(x_x, 0) * symin * hai) * 100 + 0.5) / 100
+                ax1 = Fix(pixel_mm * x_x * 100 + 0.5) / 100
+                az1 = Fix((staatai + c(x_x, 0) * height_scale * hai) * 100 + 0.5) / 100
                 ay1 = 0
 
-                ax2 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
+                ax2 = Fix(pixel_mm * (x_x + 1) * 100 + 0.5) / 100
                 az2 = 0
                 ay2 = 0
 
@@ -540,7 +540,7 @@ Public Class Form1
                 bz1 = az1
                 by1 = 0
                 bx2 = ax2
-                bz2 = Fix((staatai + c(x_x + 1, 0) * symin * hai) * 100 + 0.5) / 100
+                bz2 = Fix((staatai + c(x_x + 1, 0) * height_scale * hai) * 100 + 0.5) / 100
                 by2 = 0
                 bx3 = ax2
                 bz3 = 0
@@ -581,16 +581,16 @@ Public Class Form1
 
             'y=最大の側面と底面
             For x_x = 0 To x - 2 Step 1
-                ax1 = Fix(sxmax * x_x * 100 + 0.5) / 100
-                az1 = Fix((staatai + c(x_x, y - 1) * symin * hai) * 100 + 0.5) / 100
+                ax1 = Fix(pixel_mm * x_x * 100 + 0.5) / 100
+                az1 = Fix((staatai + c(x_x, y - 1) * height_scale * hai) * 100 + 0.5) / 100
                 ay1 = daiza_y
 
                 ax2 = ax1
                 az2 = 0
                 ay2 = ay1
 
-                ax3 = Fix(sxmax * (x_x + 1) * 100 + 0.5) / 100
-                az3 = Fix((staatai + c(x_x + 1, y - 1) * symin * hai) * 100 + 0.5) / 100
+                ax3 = Fix(pixel_mm * (x_x + 1) * 100 + 0.5) / 100
+                az3 = Fix((staatai + c(x_x + 1, y - 1) * height_scale * hai) * 100 + 0.5) / 100
                 ay3 = ay1
 
                 bx1 = ax3
