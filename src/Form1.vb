@@ -60,13 +60,13 @@ Public Class Form1
         ' Runs even when the dialog is cancelled, reloading whatever path f_in already holds.
         If Trim(f_in.Text) <> "" Then
 
-            Dim hAni As Image
+            Dim img As Image
 
             Try
-                hAni = Image.FromFile(f_in.Text)
+                img = Image.FromFile(f_in.Text)
                 ' The image it replaces is released, and with it its file.
                 If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
-                PictureBox1.Image = hAni
+                PictureBox1.Image = img
                 Dim yoko As Integer
                 Dim tate As Integer
 
@@ -959,12 +959,12 @@ Public Class Form1
 
         If Trim(f_in.Text) <> "" Then
 
-            Dim hAni As Image
+            Dim img As Image
 
             Try
-                hAni = Image.FromFile(f_in.Text)
+                img = Image.FromFile(f_in.Text)
                 If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
-                PictureBox1.Image = hAni
+                PictureBox1.Image = img
                 Dim yoko As Integer
                 Dim tate As Integer
 
